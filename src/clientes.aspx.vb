@@ -225,7 +225,7 @@ Public Class clientes
     ''' </summary>
     Private Sub LimpaCampos()
         ddlDocumento.SelectedValue = "CPF"
-        ddlStatus.SelectedValue = "Ativo"
+        ddlStatus.SelectedValue = "1"
         txtCodigo.Text = ""
         txtDocumento.Text = ""
         txtNome.Text = ""
