@@ -379,7 +379,7 @@ Public Class produtos
             txtDt_Cadastro.Text = pro.dt_cadastro
             txtDt_Atualizacao.Text = pro.dt_atualizacao
             ddlEntrega.SelectedValue = pro.entrega
-            ddlStatus.Text = IIf(pro.status = 1, "Ativo", "Inativo")
+            ddlStatus.Text = pro.status
             txtEst_Atual.Text = pro.est_atual
             txtEst_Min.Text = pro.est_minimo
             txtEst_Fisico.Text = pro.est_fisico

@@ -65,6 +65,18 @@ Public Class Navegador
     End Function
 
     ''' <summary>
+    ''' The texts of a list's items.
+    ''' </summary>
+    Public Function Opcoes(id As String) As List(Of String)
+        Dim lista As New List(Of String)
+        Dim caixa = Regex.Match(Html, "<select\b[^>]*id=""(?:[^""]*_)?" & id & """.*?</select>", RegexOptions.Singleline).Value
+        For Each opcao As Match In Regex.Matches(caixa, "<option\b[^>]*>([^<]*)<")
+            lista.Add(WebUtility.HtmlDecode(opcao.Groups(1).Value))
+        Next
+        Return lista
+    End Function
+
+    ''' <summary>
     ''' The texts of each data row's cells of a grid.
     ''' </summary>
     Public Function Linhas(grade As String) As List(Of String())

@@ -7,7 +7,7 @@ bash start.sh
 dotnet build tests/Tests.vbproj -nologo -v q
 runner=$(find "${NUGET_PACKAGES:-$HOME/.nuget/packages}/xunit.runner.console/2.9.3" -name xunit.console.exe -path "*net472*" | head -1)
 set +e
-mono "$runner" tests/bin/Tests.dll -parallel none -noshadow | tee /tmp/loja-testes.log
+mono "$runner" tests/bin/Tests.dll -parallel none -noshadow -appdomains denied | tee /tmp/loja-testes.log
 codigo=${PIPESTATUS[0]}
 awk '/Total:/ { gsub(",", ""); for (i = 1; i <= NF; i++) { if ($i == "Total:") t = $(i+1); if ($i == "Failed:") f = $(i+1); if ($i == "Errors:") e = $(i+1) } }
      END { print (t - f - e) " passed, " (f + e) " failed" }' /tmp/loja-testes.log
