@@ -664,7 +664,11 @@ Public Class pedidos
 
     Public Sub AlteraPedido(ByVal pedido As Integer)
         Try
-
+            Dim altera As New PedidoBLL
+            Dim fecha As New Pedido
+            fecha.cod = pedido
+            fecha.acao = 3
+            altera.Salvar(fecha)
         Catch ex As Exception
             lblErro.Text = ex.Message
         End Try

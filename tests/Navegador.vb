@@ -96,7 +96,8 @@ Public Class Navegador
     ''' Answers the server's MsgBox with this title with its default button, Yes, on the Xvfb display.
     ''' </summary>
     Public Shared Function ResponderMsgBox(titulo As String) As Process
-        Dim info As New ProcessStartInfo("xdotool", "search --sync --name """ & titulo & """ key --window %1 Return") With {.UseShellExecute = False}
+        Dim script = IO.Path.Combine(IO.Path.GetDirectoryName(GetType(Navegador).Assembly.Location), "..", "responder-msgbox.sh")
+        Dim info As New ProcessStartInfo("bash", """" & script & """ """ & titulo & """") With {.UseShellExecute = False}
         info.EnvironmentVariables("DISPLAY") = If(Environment.GetEnvironmentVariable("TELA"), ":99")
         Return Process.Start(info)
     End Function

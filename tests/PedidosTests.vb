@@ -1,0 +1,201 @@
+''' <summary>
+''' The order and sale screen, cadastros/pedidos.aspx. Its cart belongs to the till of store 1.
+''' </summary>
+Public Class PedidosTests
+    ''' <summary>
+    ''' Signs in and opens the page with an empty cart.
+    ''' </summary>
+    Private Shared Function Abrir() As Navegador
+        Dim nav As New Navegador
+        nav.Entrar()
+        nav.Abrir("/cadastros/pedidos.aspx")
+        nav.Clicar("imgbtnCancelar")
+        Return nav
+    End Function
+
+    Private Shared Function Linha(nav As Navegador, grade As String, coluna As Integer, texto As String) As Integer
+        Return nav.Linhas(grade).FindIndex(Function(celulas) celulas(coluna) = texto)
+    End Function
+
+    Private Shared Sub SelecionarCliente(nav As Navegador, nome As String)
+        nav.Disparar("dgvCliente", "Select$" & Linha(nav, "dgvCliente", 2, nome))
+    End Sub
+
+    Private Shared Sub PorNoCarrinho(nav As Navegador, modelo As String, quantidade As String)
+        nav.Disparar("dgvProduto", "Select$" & Linha(nav, "dgvProduto", 4, modelo))
+        nav.Clicar("btnProduto", "txtQuantidade", quantidade)
+    End Sub
+
+    ''' <summary>
+    ''' Saves an order of a new customer: 2 × 20,50 and 1 × 80,00 of two new products; returns the
+    ''' first product's model, with the page showing the order among open ones.
+    ''' </summary>
+    Private Shared Function PedidoSalvo(nav As Navegador) As String
+        Dim nome = ClientesTests.NovoCliente(nav)
+        Dim camiseta = ProdutosTests.NovoProduto(nav, "20.5", "50"), calca = ProdutosTests.NovoProduto(nav, "80", "10")
+        nav.Abrir("/cadastros/pedidos.aspx")
+        nav.Clicar("imgbtnCancelar")
+        SelecionarCliente(nav, nome)
+        PorNoCarrinho(nav, camiseta, "2")
+        PorNoCarrinho(nav, calca, "1")
+        nav.Clicar("imgbtnAdicionar")
+        Return camiseta
+    End Function
+
+    Private Shared Sub SelecionarUltimoPedido(nav As Navegador)
+        nav.Disparar("dgvPedido", "Select$" & (nav.Linhas("dgvPedido").Count - 1))
+    End Sub
+
+    <Fact>
+    Public Sub AbrirMostraGradesVendedoresFormasEData()
+        Dim nav As New Navegador
+        Dim nome = ClientesTests.NovoCliente(nav), modelo = ProdutosTests.NovoProduto(nav, "20.5", "50")
+        nav = Abrir()
+        Assert.True(Linha(nav, "dgvCliente", 2, nome) >= 0)
+        Assert.True(Linha(nav, "dgvProduto", 4, modelo) >= 0)
+        Assert.Equal({"Ana", "Bruno"}, nav.Opcoes("ddlVendedor"))
+        Assert.Contains("Dinheiro", nav.Opcoes("ddlForma"))
+        Assert.Equal({Date.Today.ToString("dd/MM/yyyy"), "0,00"}, {nav.Valor("txtData"), nav.Valor("txtPedidoTotal")})
+    End Sub
+
+    <Fact>
+    Public Sub SelecionarClienteMostraEnderecoEmPartes()
+        Dim nav As New Navegador
+        Dim nome = ClientesTests.NovoCliente(nav)
+        nav = Abrir()
+        SelecionarCliente(nav, nome)
+        Assert.Equal({"Apelido", "01310100", "Av. Paulista / Bela Vista / São Paulo / SP", "maria@loja.com"},
+                     {nav.Valor("txtNome"), nav.Valor("txtCEP"), nav.Valor("txtEndereco"), nav.Valor("txtEmail")})
+    End Sub
+
+    <Fact>
+    Public Sub CadastrarClienteAquiExigeCamposESalvaOsTres()
+        Dim nav = Abrir()
+        nav.Clicar("btnCliente")
+        Assert.Equal("Informe o numero do documento!!", nav.Texto("lblErro"))
+        nav.Clicar("imgbtnCliente", "txtDocumento", "1")
+        Assert.Equal("Informe o nome!!", nav.Texto("lblErro"))
+        nav.Clicar("btnCliente", "txtDocumento", "1", "txtNome", "N")
+        Assert.Equal("Informe o CEP!!", nav.Texto("lblErro"))
+        Dim nome = "Balcão " & Guid.NewGuid().ToString("N").Substring(0, 8)
+        nav.Clicar("imgbtnCliente", "txtDocumento", "111.222.333-44", "txtNome", nome, "txtCEP", "01001000",
+                   "txtEndereco", "Praça da Sé / Sé / São Paulo / SP", "txtNumero", "1", "txtEmail", "balcao@loja.com", "txtTelefone", "1155556666")
+        Assert.Equal("Cliente cadastrado com sucesso!!", nav.Texto("lblErro"))
+        Assert.Equal("Sé|1155556666", Banco.Valor("SELECT e.bairro || '|' || c.telefone FROM cliente k, endereco e, contato c WHERE k.nome = '" & nome &
+                                                  "' AND e.codcliente = k.cod AND c.codcliente = k.cod"))
+    End Sub
+
+    <Fact>
+    Public Sub AdicionarProdutoExigeCamposESomaOCarrinho()
+        Dim nav As New Navegador
+        Dim camiseta = ProdutosTests.NovoProduto(nav, "20.5", "50"), calca = ProdutosTests.NovoProduto(nav, "80", "10")
+        nav = Abrir()
+        nav.Clicar("btnProduto")
+        Assert.Equal("Quantidade em branco !!", nav.Texto("lblErro"))
+        nav.Disparar("dgvProduto", "Select$" & Linha(nav, "dgvProduto", 4, camiseta))
+        Assert.Equal("20,50", nav.Valor("txtValor"))
+        nav.Clicar("btnProduto", "txtQuantidade", "2", "txtDescricao", "")
+        Assert.Equal("Descrição em branco !!", nav.Texto("lblErro"))
+        nav.Clicar("btnProduto", "txtQuantidade", "2", "txtDescricao", "Camiseta", "txtValor", "")
+        Assert.Equal("Valor em branco !!", nav.Texto("lblErro"))
+        PorNoCarrinho(nav, camiseta, "2")
+        PorNoCarrinho(nav, calca, "1")
+        Dim linhas = nav.Linhas("gdvCarrinho")
+        Assert.Equal(2, linhas.Count)
+        Assert.Equal({"Camiseta " & camiseta & " Azul M", "2", "41,00"}, {linhas(0)(3), linhas(0)(4), linhas(0)(6)})
+        Assert.Equal("121,00", nav.Valor("txtPedidoTotal"))
+    End Sub
+
+    <Fact>
+    Public Sub RemoverLinhaDoCarrinhoRecalculaTotal()
+        Dim nav As New Navegador
+        Dim camiseta = ProdutosTests.NovoProduto(nav, "20.5", "50"), calca = ProdutosTests.NovoProduto(nav, "80", "10")
+        nav = Abrir()
+        PorNoCarrinho(nav, camiseta, "2")
+        PorNoCarrinho(nav, calca, "1")
+        nav.Disparar("gdvCarrinho", "Delete$0")
+        Assert.Equal(1, nav.Linhas("gdvCarrinho").Count)
+        Assert.Equal("80,00", nav.Valor("txtPedidoTotal"))
+    End Sub
+
+    <Fact>
+    Public Sub SalvarPedidoExigeClienteECarrinho()
+        Dim nav = Abrir()
+        nav.Clicar("imgbtnAdicionar")
+        Assert.Equal("Selecione um cliente !!", nav.Texto("lblErro"))
+        nav.Clicar("imgbtnAdicionar", "txtCodigo", "1")
+        Assert.Equal("Inclua algum produto !!", nav.Texto("lblErro"))
+
+        PedidoSalvo(nav)
+        Assert.Equal("Pedido cadastrado com sucesso !!", nav.Texto("lblErro"))
+        Dim pedido = nav.Linhas("dgvPedido").FindLast(Function(celulas) True)
+        Assert.Equal("121,00", pedido(3))
+        Assert.Equal("2", Banco.Valor("SELECT count(*) FROM movimentacao WHERE codpedido = " & pedido(1)))
+    End Sub
+
+    <Fact>
+    Public Sub SelecionarPedidoTrazClienteTotalEItens()
+        Dim nav As New Navegador
+        nav.Entrar()
+        Dim camiseta = PedidoSalvo(nav)
+        nav.Clicar("imgbtnCancelar")
+        SelecionarUltimoPedido(nav)
+        Assert.Equal({nav.Linhas("dgvPedido").FindLast(Function(celulas) True)(1), "Apelido", "121,00"},
+                     {nav.Valor("txtPedido"), nav.Valor("txtNome"), nav.Valor("txtPedidoTotal")})
+        Dim linhas = nav.Linhas("gdvCarrinho")
+        Assert.Equal(2, linhas.Count)
+        Assert.Equal("Camiseta " & camiseta & " Azul M", linhas(0)(3))
+    End Sub
+
+    <Fact>
+    Public Sub EditarGuardaItensERemoverPerguntaNoServidorEExclui()
+        Dim nav As New Navegador
+        nav.Entrar()
+        PedidoSalvo(nav)
+        SelecionarUltimoPedido(nav)
+        Dim pedido = nav.Valor("txtPedido")
+        nav.Disparar("gdvCarrinho", "Delete$1")
+        nav.Clicar("imgbtnEditar")
+        Assert.Equal("Pedido Alterado com sucesso !!", nav.Texto("lblErro"))
+        Assert.Equal("1", Banco.Valor("SELECT count(*) FROM movimentacao WHERE codpedido = " & pedido))
+        Using resposta = Navegador.ResponderMsgBox("Remover pedido")
+            nav.Clicar("imgbtnRemover")
+            Assert.True(resposta.WaitForExit(10000))
+        End Using
+        Assert.Equal("Pedido removido com sucesso !!", nav.Texto("lblErro"))
+        Assert.Equal("0|0", Banco.Valor("SELECT (SELECT count(*) FROM pedido WHERE cod = " & pedido & ") || '|' || (SELECT count(*) FROM movimentacao WHERE codpedido = " & pedido & ")"))
+    End Sub
+
+    <Fact>
+    Public Sub PagarRecusaValorIncorretoEFechaOPedidoPago()
+        Dim nav As New Navegador
+        nav.Entrar()
+        Dim camiseta = PedidoSalvo(nav)
+        SelecionarUltimoPedido(nav)
+        Dim pedido = nav.Valor("txtPedido")
+        nav.Clicar("btnPagamento", "txtPedidoValor", "")
+        Assert.Equal("Valor incorreto!!", nav.Texto("lblErro"))
+        nav.Clicar("imgbtnPedido", "txtPedidoValor", "0")
+        Assert.Equal("Valor incorreto!!", nav.Texto("lblErro"))
+        nav.Clicar("btnPagamento", "txtPedidoValor", "130")
+        Assert.Equal("Pedido finalizado com sucesso!", nav.Texto("lblErro"))
+        Assert.Equal("9,00", nav.Valor("txtPedidoTroco"))
+        Assert.Equal("130.00|9.00", Banco.Valor("SELECT pago || '|' || troco FROM venda WHERE referencia = " & pedido))
+        Assert.Equal("48.00", Banco.Valor("SELECT est_atual FROM produto WHERE modelo = '" & camiseta & "'"))
+        nav.Abrir("/cadastros/pedidos.aspx")
+        Assert.Equal(-1, Linha(nav, "dgvPedido", 1, pedido))
+        Assert.Empty(nav.Linhas("gdvCarrinho"))
+    End Sub
+
+    <Fact>
+    Public Sub CancelarLimpaTudoEEsvaziaOCarrinho()
+        Dim nav As New Navegador
+        nav.Entrar()
+        PedidoSalvo(nav)
+        SelecionarUltimoPedido(nav)
+        nav.Clicar("imgbtnCancelar")
+        Assert.Equal({"", "", "", "0,00"}, {nav.Valor("txtPedido"), nav.Valor("txtCodigo"), nav.Valor("txtEndereco"), nav.Valor("txtPedidoTotal")})
+        Assert.Empty(nav.Linhas("gdvCarrinho"))
+        Assert.Equal("0", Banco.Valor("SELECT count(*) FROM carrinho WHERE caixa = 1"))
+    End Sub
+End Class
