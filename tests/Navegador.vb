@@ -139,7 +139,7 @@ Public Class Navegador
     Private Sub Enviar(acao As String, campos As Dictionary(Of String, String))
         Dim corpo As New StringBuilder
         For Each campo In campos
-            corpo.Append(Uri.EscapeDataString(campo.Key)).Append("="c).Append(Uri.EscapeDataString(campo.Value)).Append("&"c)
+            corpo.Append(WebUtility.UrlEncode(campo.Key)).Append("="c).Append(WebUtility.UrlEncode(campo.Value)).Append("&"c)
         Next
         Pedir(New Uri(Url, WebUtility.HtmlDecode(acao)), corpo.ToString())
     End Sub
