@@ -18,7 +18,7 @@ PGPASSWORD=loja PGOPTIONS=--client-min-messages=warning psql -h 127.0.0.1 -U loj
 pgrep -f "Xvfb $TELA" >/dev/null || (setsid Xvfb "$TELA" -screen 0 1024x768x24 >/tmp/loja-xvfb.log 2>&1 &)
 pkill -f fastcgi-mono-server4 || true
 sed -e "s|@PORTA@|$PORTA|; s|@PORTA_FASTCGI@|$PORTA_FASTCGI|; s|@RAIZ@|$PWD/src|" deploy/nginx.conf >/tmp/loja-nginx.conf
-nginx -c /tmp/loja-nginx.conf -s stop 2>/dev/null && sleep 1 || true
+nginx -c /tmp/loja-nginx.conf -s stop 2>/dev/null || true
 sleep 1
 DISPLAY=$TELA setsid fastcgi-mono-server4 /applications=/:"$PWD/src" /socket=tcp:127.0.0.1:"$PORTA_FASTCGI" >/tmp/loja-fastcgi.log 2>&1 &
 nginx -c /tmp/loja-nginx.conf
