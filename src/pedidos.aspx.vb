@@ -26,9 +26,9 @@ Public Class pedidos
         CarregaGridProduto(produto)
         CarregaGridCliente(cliente)
         CarregaGridPedido(pedido)
-        CarregaGridCarrinho()
+        If Not Page.IsPostBack Then CarregaGridCarrinho()
         CarregaFuncionario()
-        CarregaForma()
+        If Not Page.IsPostBack Then CarregaForma()
 
         txtData.Text = Date.Now.ToShortDateString
 

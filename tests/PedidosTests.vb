@@ -188,6 +188,31 @@ Public Class PedidosTests
     End Sub
 
     <Fact>
+    Public Sub PagarEmPartesOuComDescontoFechaOPedidoNoResto()
+        Dim nav As New Navegador
+        nav.Entrar()
+        Dim camiseta = PedidoSalvo(nav)
+        SelecionarUltimoPedido(nav)
+        Dim pedido = nav.Valor("txtPedido")
+        nav.Clicar("btnPagamento", "txtPedidoValor", "30", "ddlForma", "2")
+        Assert.Equal("91,00", nav.Valor("txtPedidoTotal"))
+        nav.Clicar("btnPagamento", "txtPedidoValor", "100", "ddlForma", "2")
+        Assert.Equal({"Pedido finalizado com sucesso!", "9,00"}, {nav.Texto("lblErro"), nav.Valor("txtPedidoTroco")})
+        Assert.Equal("30.00|2|0.00;100.00|2|9.00", Banco.Valor("SELECT string_agg(pago || '|' || codforma || '|' || troco, ';' ORDER BY cod) FROM venda WHERE referencia = " & pedido))
+        Assert.Equal("48.00|0", Banco.Valor("SELECT est_atual || '|' || (SELECT count(*) FROM pedido WHERE cod = " & pedido & " AND status = 1) FROM produto WHERE modelo = '" & camiseta & "'"))
+        Assert.Empty(nav.Linhas("gdvCarrinho"))
+
+        PedidoSalvo(nav)
+        SelecionarUltimoPedido(nav)
+        pedido = nav.Valor("txtPedido")
+        nav.Clicar("btnPagamento", "txtPedidoValor", "-5")
+        Assert.Equal({"5,00", "116,00"}, {nav.Valor("txtPedidoDesconto"), nav.Valor("txtPedidoTotal")})
+        nav.Clicar("btnPagamento", "txtPedidoValor", "116")
+        Assert.Equal("Pedido finalizado com sucesso!", nav.Texto("lblErro"))
+        Assert.Equal("116.00|5.00", Banco.Valor("SELECT string_agg(pago || '|' || desconto, ';') FROM venda WHERE referencia = " & pedido))
+    End Sub
+
+    <Fact>
     Public Sub CancelarLimpaTudoEEsvaziaOCarrinho()
         Dim nav As New Navegador
         nav.Entrar()
