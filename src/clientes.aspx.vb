@@ -148,8 +148,8 @@ Public Class clientes
             cliente.nome = txtNome.Text
             cliente.apelido = txtApelido.Text
             cliente.status = ddlStatus.SelectedValue
-            ' The exact text "  /  /" counts as no birth date and is saved as 01/01/1900.
-            cliente.nascimento = IIf((txtNascimento.Text) = "  /  /", "01/01/1900", txtNascimento.Text)
+            ' A blank birth date counts as none and is saved as 01/01/1900.
+            cliente.nascimento = IIf((txtNascimento.Text.Trim) = "", "01/01/1900", txtNascimento.Text)
 
 
             cliente.acao = flag
@@ -307,8 +307,8 @@ Public Class clientes
     End Sub
     Protected Sub dgvCliente_RowDataBound(sender As Object, e As GridViewRowEventArgs) Handles dgvCliente.RowDataBound
         If e.Row.RowType = DataControlRowType.DataRow Then
-            ' Every data row gets one "0" in front of cell 5, whatever its length.
-            e.Row.Cells(5).Text = "0" & e.Row.Cells(5).Text & ""
+            ' Cell 5 is the CEP: a 7-digit value gets back the leading zero it lost as a number.
+            e.Row.Cells(5).Text = IIf(Len(e.Row.Cells(5).Text) = 7, "0" & e.Row.Cells(5).Text, e.Row.Cells(5).Text)
             ' Only "1" shows as Ativo; any other status text shows as Inativo.
             If e.Row.Cells(6).Text = "1" Then e.Row.Cells(6).Text = "Ativo" Else e.Row.Cells(6).Text = "Inativo"
         End If

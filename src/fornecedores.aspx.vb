@@ -292,10 +292,10 @@ Partial Public Class fornecedores
 
     Protected Sub dgvFornecedor_RowDataBound(sender As Object, e As GridViewRowEventArgs) Handles dgvFornecedor.RowDataBound
         If e.Row.RowType = DataControlRowType.DataRow Then
-            ' These cell indexes depend on the column order in the markup. Column 5 gets a leading
-            ' "0", and in column 6 a status of "1" shows as Ativo while any other value shows as
-            ' Inativo.
-            e.Row.Cells(5).Text = "0" & e.Row.Cells(5).Text & ""
+            ' These cell indexes depend on the column order in the markup. Column 5, the CEP, gets
+            ' back its leading "0" when it has 7 digits, and in column 6 a status of "1" shows as
+            ' Ativo while any other value shows as Inativo.
+            e.Row.Cells(5).Text = IIf(Len(e.Row.Cells(5).Text) = 7, "0" & e.Row.Cells(5).Text, e.Row.Cells(5).Text)
             If e.Row.Cells(6).Text = "1" Then
                 e.Row.Cells(6).Text = "Ativo"
             Else : e.Row.Cells(6).Text = "Inativo"

@@ -3,13 +3,14 @@
 ''' </summary>
 Public Class ClientesTests
     ''' <summary>
-    ''' Signs in, opens the page and adds a customer with every field filled; returns its name.
+    ''' Signs in, opens the page and adds a customer with every field filled but, when blank, the
+    ''' birth date; returns its name.
     ''' </summary>
-    Friend Shared Function NovoCliente(nav As Navegador) As String
+    Friend Shared Function NovoCliente(nav As Navegador, Optional nascimento As String = "10/05/1980") As String
         Dim nome = "Cliente " & Guid.NewGuid().ToString("N").Substring(0, 8)
         nav.Entrar()
         nav.Abrir("/cadastros/clientes.aspx")
-        nav.Clicar("imgbtnAdicionar", "txtDocumento", "123.456.789-00", "txtNome", nome, "txtApelido", "Apelido", "txtNascimento", "10/05/1980",
+        nav.Clicar("imgbtnAdicionar", "txtDocumento", "123.456.789-00", "txtNome", nome, "txtApelido", "Apelido", "txtNascimento", nascimento,
                    "txtCEP", "01310100", "txtLogradouro", "Av. Paulista", "txtN", "1000", "txtComplemento", "ap 1", "txtBairro", "Bela Vista",
                    "txtCidade", "São Paulo", "txtUF", "SP", "txtRepresentante", "Maria", "txtEmail", "maria@loja.com", "txtTelefone", "1133334444",
                    "txtCelular", "11999998888", "txtFax", "")
@@ -70,14 +71,17 @@ Public Class ClientesTests
     <Fact>
     Public Sub EditarExigeSelecaoESalvaOsTres()
         Dim nav As New Navegador
-        Dim nome = NovoCliente(nav)
+        Dim nome = NovoCliente(nav, "")
+        Assert.Equal("Cliente cadastrado com sucesso!!", nav.Texto("lblErro"))
         nav.Clicar("imgbtnEditar")
         Assert.Equal("Selecione alguem para editar!!", nav.Texto("lblErro"))
         Selecionar(nav, nome)
         nav.Clicar("imgbtnEditar", "txtApelido", "Novo", "txtCEP", "20040002", "txtEmail", "novo@loja.com")
         Assert.Equal("Cliente editado com sucesso!!", nav.Texto("lblErro"))
+        nav.Clicar("imgbtnPesquisar", "txtNome", nome, "ddlStatus", "1")
+        Assert.Equal("20040002", nav.Linhas("dgvCliente")(0)(5))
         Selecionar(nav, nome)
-        Assert.Equal({"Novo", "20040002", "novo@loja.com"}, {nav.Valor("txtApelido"), nav.Valor("txtCEP"), nav.Valor("txtEmail")})
+        Assert.Equal({"Novo", "20040002", "novo@loja.com", "01/01/1900"}, {nav.Valor("txtApelido"), nav.Valor("txtCEP"), nav.Valor("txtEmail"), nav.Valor("txtNascimento")})
     End Sub
 
     <Fact>

@@ -69,8 +69,10 @@ Public Class FornecedoresTests
         Selecionar(nav, razao)
         nav.Clicar("imgbtnEditar", "txtDocumento", "")
         Assert.Equal("Informe o numero do CNPJ!!", nav.Texto("lblErro"))
-        nav.Clicar("imgbtnEditar", "txtDocumento", "98.765.432/0001-10", "txtFantasia", "Malhas", "txtTelefone", "1144445555")
+        nav.Clicar("imgbtnEditar", "txtDocumento", "98.765.432/0001-10", "txtFantasia", "Malhas", "txtTelefone", "1144445555", "txtCEP", "20040002")
         Assert.Equal("Fornecedor editado com sucesso!!", nav.Texto("lblErro"))
+        nav.Clicar("imgbtnPesquisar", "txtRazao", razao)
+        Assert.Equal("20040002", nav.Linhas("dgvFornecedor")(0)(5))
         Selecionar(nav, razao)
         Assert.Equal({"98.765.432/0001-10", "Malhas", "1144445555"}, {nav.Valor("txtDocumento"), nav.Valor("txtFantasia"), nav.Valor("txtTelefone")})
     End Sub
