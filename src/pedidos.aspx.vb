@@ -27,7 +27,7 @@ Public Class pedidos
         CarregaGridCliente(cliente)
         CarregaGridPedido(pedido)
         If Not Page.IsPostBack Then CarregaGridCarrinho()
-        CarregaFuncionario()
+        If Not Page.IsPostBack Then CarregaFuncionario()
         If Not Page.IsPostBack Then CarregaForma()
 
         txtData.Text = Date.Now.ToShortDateString
@@ -630,6 +630,9 @@ Public Class pedidos
                     carrinho.CancelaCarrinho(0, Session("loja"))
 
                     LimpaTudo()
+                    Dim pedido As New Pedido
+                    pedido.status = 1
+                    CarregaGridPedido(pedido)
                     txtModelo.Focus()
                     lblErro.Text = "Pedido finalizado com sucesso!"
                 End If
@@ -677,6 +680,9 @@ Public Class pedidos
     Protected Sub imgbtnRemover_Click(sender As Object, e As Web.UI.ImageClickEventArgs) Handles imgbtnRemover.Click
         If MsgBox("Deseja realmente remover?", MsgBoxStyle.YesNo, "Remover pedido") = MsgBoxResult.Yes Then
             SalvaOrcamento(3)
+            Dim pedido As New Pedido
+            pedido.status = 1
+            CarregaGridPedido(pedido)
         Else
             Exit Sub
         End If

@@ -27,14 +27,14 @@ Public Class PedidosTests
     End Sub
 
     ''' <summary>
-    ''' Saves an order of a new customer: 2 × 20,50 and 1 × 80,00 of two new products; returns the
-    ''' first product's model, with the page showing the order among open ones.
+    ''' Saves an order of a new customer sold by Bruno: 2 × 20,50 and 1 × 80,00 of two new products;
+    ''' returns the first product's model, with the page showing the order among open ones.
     ''' </summary>
     Private Shared Function PedidoSalvo(nav As Navegador) As String
         Dim nome = ClientesTests.NovoCliente(nav)
         Dim camiseta = ProdutosTests.NovoProduto(nav, "20.5", "50"), calca = ProdutosTests.NovoProduto(nav, "80", "10")
         nav.Abrir("/cadastros/pedidos.aspx")
-        nav.Clicar("imgbtnCancelar")
+        nav.Clicar("imgbtnCancelar", "ddlVendedor", "2")
         SelecionarCliente(nav, nome)
         PorNoCarrinho(nav, camiseta, "2")
         PorNoCarrinho(nav, calca, "1")
@@ -131,6 +131,7 @@ Public Class PedidosTests
         Dim pedido = nav.Linhas("dgvPedido").FindLast(Function(celulas) True)
         Assert.Equal("121,00", pedido(3))
         Assert.Equal("2", Banco.Valor("SELECT count(*) FROM movimentacao WHERE codpedido = " & pedido(1)))
+        Assert.Equal("2|2|2", nav.Valor("ddlVendedor") & "|" & Banco.Valor("SELECT codfuncionario || '|' || (SELECT max(codfuncionario) FROM movimentacao WHERE codpedido = pedido.cod) FROM pedido WHERE cod = " & pedido(1)))
     End Sub
 
     <Fact>
@@ -164,6 +165,7 @@ Public Class PedidosTests
         End Using
         Assert.Equal("Pedido removido com sucesso !!", nav.Texto("lblErro"))
         Assert.Equal("0|0", Banco.Valor("SELECT (SELECT count(*) FROM pedido WHERE cod = " & pedido & ") || '|' || (SELECT count(*) FROM movimentacao WHERE codpedido = " & pedido & ")"))
+        Assert.Equal(-1, Linha(nav, "dgvPedido", 1, pedido))
     End Sub
 
     <Fact>
@@ -182,7 +184,6 @@ Public Class PedidosTests
         Assert.Equal("9,00", nav.Valor("txtPedidoTroco"))
         Assert.Equal("130.00|9.00", Banco.Valor("SELECT pago || '|' || troco FROM venda WHERE referencia = " & pedido))
         Assert.Equal("48.00", Banco.Valor("SELECT est_atual FROM produto WHERE modelo = '" & camiseta & "'"))
-        nav.Abrir("/cadastros/pedidos.aspx")
         Assert.Equal(-1, Linha(nav, "dgvPedido", 1, pedido))
         Assert.Empty(nav.Linhas("gdvCarrinho"))
     End Sub
