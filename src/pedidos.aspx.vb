@@ -218,6 +218,9 @@ Public Class pedidos
                 If SalvarContato(flag) Then
                     lblErro.Text = "Cliente cadastrado com sucesso!!"
                     txtDescricao.Focus()
+                    Dim cliente As New Cliente
+                    cliente.status = 1
+                    CarregaGridCliente(cliente)
                 Else
                     lblErro.Text = "Erro ao cadastrar o contato!!"
                 End If

@@ -81,6 +81,11 @@ Public Class PedidosTests
         nav.Clicar("imgbtnCliente", "txtDocumento", "111.222.333-44", "txtNome", nome, "txtCEP", "01001000",
                    "txtEndereco", "Praça da Sé / Sé / São Paulo / SP", "txtNumero", "1", "txtEmail", "balcao@loja.com", "txtTelefone", "1155556666")
         Assert.Equal("Cliente cadastrado com sucesso!!", nav.Texto("lblErro"))
+        For Each indice In {Linha(nav, "dgvCliente", 2, nome), nav.Linhas("dgvCliente").Count - 1}
+            Dim codigo = nav.Linhas("dgvCliente")(indice)(1)
+            nav.Disparar("dgvCliente", "Select$" & indice)
+            Assert.Equal(codigo, nav.Valor("txtCodigo"))
+        Next
         Assert.Equal("Sé|1155556666", Banco.Valor("SELECT e.bairro || '|' || c.telefone FROM cliente k, endereco e, contato c WHERE k.nome = '" & nome &
                                                   "' AND e.codcliente = k.cod AND c.codcliente = k.cod"))
     End Sub
