@@ -33,7 +33,7 @@ Public Class clientes
         End If
         ' Order matters: with flag 1, SalvarCliente writes the new code into txtCodigo, and the
         ' address and contact saves read it back as codCliente. Each later save runs only if the
-        ' earlier one returned True.
+        ' earlier one returned True; when one fails, ExcluiCliente takes back what was stored.
         If SalvarCliente(1) Then
             If SalvarEndereco(1) Then
                 If SalvarContato(1) Then
@@ -43,9 +43,11 @@ Public Class clientes
                     ' The failing step already put its exception message in lblErro; this generic
                     ' text replaces it.
                     lblErro.Text = "Erro ao cadastrar o contato!!"
+                    ExcluiCliente()
                 End If
             Else
                 lblErro.Text = "Erro ao cadastrar o endereço!!"
+                ExcluiCliente()
             End If
         Else
             lblErro.Text = "Erro ao cadastrar o cliente!!"
@@ -155,8 +157,8 @@ Public Class clientes
             cliente.acao = flag
             cliNegocio.Salvar(cliente)
             If flag = 1 Then
-                ' Reads the newest code for the shop in Session("loja") so the address and contact
-                ' rows can point to the customer just added.
+                ' Reads the code of the customer just added, so the address and contact rows can
+                ' point to it.
                 txtCodigo.Text = cliNegocio.GetUltimoCodigo(Session("loja"))
             End If
             Return True
@@ -165,6 +167,19 @@ Public Class clientes
             Return False
         End Try
     End Function
+    ''' <summary>
+    ''' Takes back an add that stopped after the customer was stored: deletes it with what was
+    ''' stored for it, and clears its code.
+    ''' </summary>
+    Private Sub ExcluiCliente()
+        Try
+            Dim cliNegocio As New ClienteBLL
+            cliNegocio.ExcluiCliente(txtCodigo.Text)
+            txtCodigo.Text = ""
+        Catch ex As Exception
+            lblErro.Text = ex.Message
+        End Try
+    End Sub
     Private Function SalvarEndereco(ByVal flag As Integer) As Boolean
         Try
             Dim endNegocio As New EnderecoBLL

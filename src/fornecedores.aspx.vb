@@ -35,8 +35,8 @@ Partial Public Class fornecedores
         Else
             ' The supplier must be saved first: on add, SalvarFornecedor writes the new code into
             ' txtCodigo, and the address and contact saves read it as codFornecedor. Each step
-            ' runs only if the one before returned True, and nothing here undoes an earlier save
-            ' when a later one fails.
+            ' runs only if the one before returned True; when a later one fails, ExcluiFornecedor
+            ' takes back what was stored.
             If SalvarFornecedor(1) Then
                 If SalvarEndereco(1) Then
                     If SalvarContato(1) Then
@@ -44,9 +44,11 @@ Partial Public Class fornecedores
                         lblErro.Text = "Fornecedor cadastrado com sucesso!!"
                     Else
                         lblErro.Text = "Erro ao cadastrar o contato!!"
+                        ExcluiFornecedor()
                     End If
                 Else
                     lblErro.Text = "Erro ao cadastrar o endereço!!"
+                    ExcluiFornecedor()
                 End If
             Else
                 lblErro.Text = "Erro ao cadastrar o fornecedor!!"
@@ -156,6 +158,20 @@ Partial Public Class fornecedores
             Return False
         End Try
     End Function
+
+    ''' <summary>
+    ''' Takes back an add that stopped after the supplier was stored: deletes it with what was
+    ''' stored for it, and clears its code.
+    ''' </summary>
+    Private Sub ExcluiFornecedor()
+        Try
+            Dim bll As New BLL.FornecedorBLL
+            bll.ExcluiFornecedor(CInt(txtCodigo.Text))
+            txtCodigo.Text = ""
+        Catch ex As Exception
+            lblErro.Text = ex.Message
+        End Try
+    End Sub
 
     Private Function SalvarEndereco(ByVal flag As Integer) As Boolean
         Try

@@ -23,14 +23,16 @@ Public Class pedidos
         produto.status = 1
         pedido.status = 1
 
-        CarregaGridProduto(produto)
-        CarregaGridCliente(cliente)
-        CarregaGridPedido(pedido)
-        If Not Page.IsPostBack Then CarregaGridCarrinho()
-        If Not Page.IsPostBack Then CarregaFuncionario()
-        If Not Page.IsPostBack Then CarregaForma()
+        If Not Page.IsPostBack Then
+            CarregaGridProduto(produto)
+            CarregaGridCliente(cliente)
+            CarregaGridPedido(pedido)
+            CarregaGridCarrinho()
+            CarregaFuncionario()
+            CarregaForma()
 
-        txtData.Text = Date.Now.ToShortDateString
+            txtData.Text = Date.Now.ToShortDateString
+        End If
 
     End Sub
 
@@ -223,9 +225,11 @@ Public Class pedidos
                     CarregaGridCliente(cliente)
                 Else
                     lblErro.Text = "Erro ao cadastrar o contato!!"
+                    ExcluiCliente()
                 End If
             Else
                 lblErro.Text = "Erro ao cadastrar o endereço!!"
+                ExcluiCliente()
             End If
         Else
             lblErro.Text = "Erro ao cadastrar o cliente!!"
@@ -261,6 +265,20 @@ Public Class pedidos
         End Try
 
     End Function
+
+    ''' <summary>
+    ''' Takes back a register that stopped after the customer was stored: deletes it with what
+    ''' was stored for it, and clears its code.
+    ''' </summary>
+    Private Sub ExcluiCliente()
+        Try
+            Dim exclui As New ClienteBLL
+            exclui.ExcluiCliente(txtCodigo.Text)
+            txtCodigo.Text = ""
+        Catch ex As Exception
+            lblErro.Text = ex.Message
+        End Try
+    End Sub
 
     Private Function SalvarEndereco(ByVal flag As Integer) As Boolean
         Try
@@ -475,9 +493,9 @@ Public Class pedidos
         End If
 
         If f = 3 Then
-            ExcluiPedido(txtPedido.Text)
+            If Not ExcluiPedido(txtPedido.Text) Then Exit Sub
         Else
-            SalvaPedido(f)
+            If Not SalvaPedido(f) Then Exit Sub
             SalvaMovimentacao(f, 0)
         End If
 
@@ -517,7 +535,7 @@ Public Class pedidos
 
             For qtd = 0 To _cars.Count - 1
                 movimentacao.data = txtData.Text
-                movimentacao.hora = txtData.Text
+                movimentacao.hora = Date.Now
                 movimentacao.item = _cars.Item(qtd).item
                 movimentacao.produto.cod = _cars.Item(qtd).produto.cod
                 movimentacao.produto.modelo = _cars.Item(qtd).produto.modelo
@@ -552,7 +570,7 @@ Public Class pedidos
         End Try
     End Sub
 
-    Public Sub SalvaPedido(ByVal flag As Integer)
+    Public Function SalvaPedido(ByVal flag As Integer) As Boolean
         Try
             Dim saveOrcamento As New Pedido
             Dim salvaOrc As New PedidoBLL
@@ -573,11 +591,13 @@ Public Class pedidos
 
 
             salvaOrc.Salvar(saveOrcamento)
+            Return True
 
         Catch ex As Exception
             lblErro.Text = ex.Message
+            Return False
         End Try
-    End Sub
+    End Function
 
     Protected Sub btnPagamento_Click(sender As Object, e As EventArgs) Handles btnPagamento.Click
         Try
@@ -613,6 +633,7 @@ Public Class pedidos
                 txtPedidoTotal.Text = String.Format("{0:n}", Convert.ToDouble(txtPedidoTotal.Text) - (-Convert.ToDouble(txtPedidoValor.Text)))
             Else
                 txtPedidoTotal.Text = String.Format("{0:n}", Convert.ToDouble(txtPedidoTotal.Text) - Convert.ToDouble(txtPedidoValor.Text))
+                txtPedidoTroco.Text = ""
 
                 If Convert.ToDouble(txtPedidoTotal.Text) > 0 Then
                     SalvaVenda(1)
@@ -636,6 +657,9 @@ Public Class pedidos
                     Dim pedido As New Pedido
                     pedido.status = 1
                     CarregaGridPedido(pedido)
+                    Dim produto As New Produto
+                    produto.status = 1
+                    CarregaGridProduto(produto)
                     txtModelo.Focus()
                     lblErro.Text = "Pedido finalizado com sucesso!"
                 End If
@@ -680,28 +704,30 @@ Public Class pedidos
         End Try
     End Sub
 
+    ' The browser asks "Deseja realmente remover?" (OnClientClick) and posts only on a Yes.
     Protected Sub imgbtnRemover_Click(sender As Object, e As Web.UI.ImageClickEventArgs) Handles imgbtnRemover.Click
-        If MsgBox("Deseja realmente remover?", MsgBoxStyle.YesNo, "Remover pedido") = MsgBoxResult.Yes Then
-            SalvaOrcamento(3)
-            Dim pedido As New Pedido
-            pedido.status = 1
-            CarregaGridPedido(pedido)
-        Else
-            Exit Sub
-        End If
+        SalvaOrcamento(3)
+        Dim pedido As New Pedido
+        pedido.status = 1
+        CarregaGridPedido(pedido)
     End Sub
 
-    Public Sub ExcluiPedido(ByVal cod As Integer)
+    Public Function ExcluiPedido(ByVal cod As String) As Boolean
         Try
             Dim exclui As New PedidoBLL
             exclui.ExcluiPedido(cod)
+            Return True
         Catch ex As Exception
             lblErro.Text = ex.Message
+            Return False
         End Try
-    End Sub
+    End Function
 
     Protected Sub imgbtnEditar_Click(sender As Object, e As Web.UI.ImageClickEventArgs) Handles imgbtnEditar.Click
         SalvaOrcamento(2)
+        Dim pedido As New Pedido
+        pedido.status = 1
+        CarregaGridPedido(pedido)
     End Sub
 
 

@@ -123,6 +123,7 @@ Public Class produtos
 #Region "Button"
 
     Protected Sub imgbtnCancelar_Click(sender As Object, e As ImageClickEventArgs) Handles imgbtnCancelar.Click
+        lblErro.Text = ""
         LimpaCampos()
     End Sub
 
@@ -131,7 +132,6 @@ Public Class produtos
     ''' status 1. The results grid and panel are hidden.
     ''' </summary>
     Private Sub LimpaCampos()
-        lblErro.Text = ""
         txtCodigo.Text = ""
         txtBarras.Text = ""
         txtRef.Text = ""
@@ -183,23 +183,20 @@ Public Class produtos
         LimpaCampos()
     End Sub
 
+    ' The browser asks "Deseja realmente remover?" (OnClientClick) and posts only on a Yes.
     Protected Sub imgbtnRemover_Click(sender As Object, e As ImageClickEventArgs) Handles imgbtnRemover.Click
-        If MsgBox("Deseja realmente remover?", MsgBoxStyle.YesNo, "Remover produto") = MsgBoxResult.Yes Then
-            If (txtCodigo.Text.Trim = "") Then
-                lblErro.Text = "Informe o codigo!!"
-                Return
-            End If
-
-            If (txtRef.Text.Trim = "") Then
-                lblErro.Text = "Informe a referência!!"
-                txtRef.Focus()
-                Return
-            End If
-
-            SalvarProduto(3)
-        Else
+        If (txtCodigo.Text.Trim = "") Then
+            lblErro.Text = "Informe o codigo!!"
             Return
         End If
+
+        If (txtRef.Text.Trim = "") Then
+            lblErro.Text = "Informe a referência!!"
+            txtRef.Focus()
+            Return
+        End If
+
+        SalvarProduto(3)
     End Sub
 
     Protected Sub imgbtnEditar_Click(sender As Object, e As ImageClickEventArgs) Handles imgbtnEditar.Click

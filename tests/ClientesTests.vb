@@ -35,6 +35,10 @@ Public Class ClientesTests
         Assert.Equal("Informe o apelido!!", nav.Texto("lblErro"))
         nav.Clicar("imgbtnAdicionar", "txtDocumento", "1", "txtNome", "N", "txtApelido", "A")
         Assert.Equal("Informe o CEP!!", nav.Texto("lblErro"))
+        ' A CEP typed with its dash fails the address: the customer stored before it is taken back.
+        Dim recusado = "Cliente " & Guid.NewGuid().ToString("N").Substring(0, 8)
+        nav.Clicar("imgbtnAdicionar", "txtDocumento", "1", "txtNome", recusado, "txtApelido", "A", "txtCEP", "01310-100")
+        Assert.Equal({"Erro ao cadastrar o endereço!!", "", "0"}, {nav.Texto("lblErro"), nav.Valor("txtCodigo"), Banco.Valor("SELECT count(*) FROM cliente WHERE nome = '" & recusado & "'")})
 
         Dim nome = NovoCliente(nav)
         Assert.Equal("Cliente cadastrado com sucesso!!", nav.Texto("lblErro"))

@@ -33,6 +33,10 @@ Public Class FornecedoresTests
         Assert.Equal("Informe o apelido!!", nav.Texto("lblErro"))
         nav.Clicar("imgbtnAdicionar", "txtDocumento", "1", "txtRazao", "R", "txtFantasia", "F")
         Assert.Equal("Informe o CEP!!", nav.Texto("lblErro"))
+        ' A house number that is not a number fails the address: the supplier stored before it is taken back.
+        Dim recusado = "Fornecedor " & Guid.NewGuid().ToString("N").Substring(0, 8)
+        nav.Clicar("imgbtnAdicionar", "txtDocumento", "1", "txtRazao", recusado, "txtFantasia", "F", "txtCEP", "04567000", "txtN", "10A")
+        Assert.Equal({"Erro ao cadastrar o endereço!!", "", "0"}, {nav.Texto("lblErro"), nav.Valor("txtCodigo"), Banco.Valor("SELECT count(*) FROM fornecedor WHERE razao = '" & recusado & "'")})
 
         Dim razao = NovoFornecedor(nav)
         Assert.Equal("Fornecedor cadastrado com sucesso!!", nav.Texto("lblErro"))

@@ -25,7 +25,7 @@ Public Class Navegador
         Dim campos = Preencher(valores)
         Dim acao = Regex.Match(Html, "<form[^>]*action=""([^""]*)""").Groups(1).Value
         Dim nomeBotao = Nome(botao)
-        Dim tag = Regex.Match(Html, "<input\b[^>]*name=""" & Regex.Escape(nomeBotao) & """[^>]*>").Value
+        Dim tag = Me.Tag(botao)
         If tag.Contains("type=""image""") Then
             campos(nomeBotao & ".x") = "1"
             campos(nomeBotao & ".y") = "1"
@@ -93,13 +93,10 @@ Public Class Navegador
     End Function
 
     ''' <summary>
-    ''' Answers the server's MsgBox with this title with its default button, Yes, on the Xvfb display.
+    ''' A form field's tag, with the script it runs in the browser.
     ''' </summary>
-    Public Shared Function ResponderMsgBox(titulo As String) As Process
-        Dim script = IO.Path.Combine(IO.Path.GetDirectoryName(GetType(Navegador).Assembly.Location), "..", "responder-msgbox.sh")
-        Dim info As New ProcessStartInfo("bash", """" & script & """ """ & titulo & """") With {.UseShellExecute = False}
-        info.EnvironmentVariables("DISPLAY") = If(Environment.GetEnvironmentVariable("TELA"), ":99")
-        Return Process.Start(info)
+    Public Function Tag(id As String) As String
+        Return Regex.Match(Html, "<input\b[^>]*name=""" & Regex.Escape(Nome(id)) & """[^>]*>").Value
     End Function
 
     Private Function Campos() As Dictionary(Of String, String)

@@ -63,9 +63,13 @@ Public Class PedidosTests
         Dim nav As New Navegador
         Dim nome = ClientesTests.NovoCliente(nav)
         nav = Abrir()
-        SelecionarCliente(nav, nome)
-        Assert.Equal({"Apelido", "01310100", "Av. Paulista / Bela Vista / São Paulo / SP", "maria@loja.com"},
-                     {nav.Valor("txtNome"), nav.Valor("txtCEP"), nav.Valor("txtEndereco"), nav.Valor("txtEmail")})
+        Dim indice = Linha(nav, "dgvCliente", 2, nome), codigo = nav.Linhas("dgvCliente")(indice)(1)
+        ' A customer that another operator adds meanwhile shifts no row of the page already shown.
+        Banco.Valor("INSERT INTO cliente (nome) VALUES ('0 Outro operador')")
+        nav.Disparar("dgvCliente", "Select$" & indice)
+        Banco.Valor("DELETE FROM cliente WHERE nome = '0 Outro operador'")
+        Assert.Equal({codigo, "Apelido", "01310100", "Av. Paulista / Bela Vista / São Paulo / SP", "maria@loja.com"},
+                     {nav.Valor("txtCodigo"), nav.Valor("txtNome"), nav.Valor("txtCEP"), nav.Valor("txtEndereco"), nav.Valor("txtEmail")})
     End Sub
 
     <Fact>
@@ -78,6 +82,9 @@ Public Class PedidosTests
         nav.Clicar("btnCliente", "txtDocumento", "1", "txtNome", "N")
         Assert.Equal("Informe o CEP!!", nav.Texto("lblErro"))
         Dim nome = "Balcão " & Guid.NewGuid().ToString("N").Substring(0, 8)
+        ' An address typed without its " / " parts fails: the customer stored before it is taken back.
+        nav.Clicar("btnCliente", "txtDocumento", "1", "txtNome", nome, "txtCEP", "01001000", "txtEndereco", "Praça da Sé")
+        Assert.Equal({"Erro ao cadastrar o endereço!!", "", "0"}, {nav.Texto("lblErro"), nav.Valor("txtCodigo"), Banco.Valor("SELECT count(*) FROM cliente WHERE nome = '" & nome & "'")})
         nav.Clicar("imgbtnCliente", "txtDocumento", "111.222.333-44", "txtNome", nome, "txtCEP", "01001000",
                    "txtEndereco", "Praça da Sé / Sé / São Paulo / SP", "txtNumero", "1", "txtEmail", "balcao@loja.com", "txtTelefone", "1155556666")
         Assert.Equal("Cliente cadastrado com sucesso!!", nav.Texto("lblErro"))
@@ -137,6 +144,10 @@ Public Class PedidosTests
         Assert.Equal("121,00", pedido(3))
         Assert.Equal("2", Banco.Valor("SELECT count(*) FROM movimentacao WHERE codpedido = " & pedido(1)))
         Assert.Equal("2|2|2", nav.Valor("ddlVendedor") & "|" & Banco.Valor("SELECT codfuncionario || '|' || (SELECT max(codfuncionario) FROM movimentacao WHERE codpedido = pedido.cod) FROM pedido WHERE cod = " & pedido(1)))
+        ' A date that is no date stops the save: the items are not stored under the order before.
+        nav.Clicar("imgbtnAdicionar", "txtData", "31/02/2026")
+        Assert.NotEqual("Pedido cadastrado com sucesso !!", nav.Texto("lblErro"))
+        Assert.Equal("2", Banco.Valor("SELECT count(*) FROM movimentacao WHERE codpedido = " & pedido(1)))
     End Sub
 
     <Fact>
@@ -154,20 +165,21 @@ Public Class PedidosTests
     End Sub
 
     <Fact>
-    Public Sub EditarGuardaItensERemoverPerguntaNoServidorEExclui()
+    Public Sub EditarGuardaDataEItensERemoverPerguntaNoNavegadorEExclui()
         Dim nav As New Navegador
         nav.Entrar()
         PedidoSalvo(nav)
+        nav.Clicar("imgbtnRemover")
+        Assert.Equal("Conversion from string """" to type 'Integer' is not valid.", nav.Texto("lblErro"))
         SelecionarUltimoPedido(nav)
         Dim pedido = nav.Valor("txtPedido")
         nav.Disparar("gdvCarrinho", "Delete$1")
-        nav.Clicar("imgbtnEditar")
+        nav.Clicar("imgbtnEditar", "txtData", "01/02/2026")
         Assert.Equal("Pedido Alterado com sucesso !!", nav.Texto("lblErro"))
-        Assert.Equal("1", Banco.Valor("SELECT count(*) FROM movimentacao WHERE codpedido = " & pedido))
-        Using resposta = Navegador.ResponderMsgBox("Remover pedido")
-            nav.Clicar("imgbtnRemover")
-            Assert.True(resposta.WaitForExit(10000))
-        End Using
+        Assert.Equal("1|2026-02-01", Banco.Valor("SELECT count(*) || '|' || (SELECT data::date FROM pedido WHERE cod = " & pedido & ") FROM movimentacao WHERE codpedido = " & pedido))
+        Assert.Equal("41,00", nav.Linhas("dgvPedido")(Linha(nav, "dgvPedido", 1, pedido))(3))
+        Assert.Contains("confirm(&#39;Deseja realmente remover?&#39;)", nav.Tag("imgbtnRemover"))
+        nav.Clicar("imgbtnRemover")
         Assert.Equal("Pedido removido com sucesso !!", nav.Texto("lblErro"))
         Assert.Equal("0|0", Banco.Valor("SELECT (SELECT count(*) FROM pedido WHERE cod = " & pedido & ") || '|' || (SELECT count(*) FROM movimentacao WHERE codpedido = " & pedido & ")"))
         Assert.Equal(-1, Linha(nav, "dgvPedido", 1, pedido))
@@ -178,7 +190,8 @@ Public Class PedidosTests
         Dim nav As New Navegador
         nav.Entrar()
         Dim camiseta = PedidoSalvo(nav)
-        SelecionarUltimoPedido(nav)
+        PedidoSalvo(nav)
+        nav.Disparar("dgvPedido", "Select$" & (nav.Linhas("dgvPedido").Count - 2))
         Dim pedido = nav.Valor("txtPedido")
         nav.Clicar("btnPagamento", "txtPedidoValor", "")
         Assert.Equal("Valor incorreto!!", nav.Texto("lblErro"))
@@ -189,8 +202,13 @@ Public Class PedidosTests
         Assert.Equal("9,00", nav.Valor("txtPedidoTroco"))
         Assert.Equal("130.00|9.00", Banco.Valor("SELECT pago || '|' || troco FROM venda WHERE referencia = " & pedido))
         Assert.Equal("48.00", Banco.Valor("SELECT est_atual FROM produto WHERE modelo = '" & camiseta & "'"))
+        Assert.Equal("48,00", nav.Linhas("dgvProduto")(Linha(nav, "dgvProduto", 4, camiseta))(5))
         Assert.Equal(-1, Linha(nav, "dgvPedido", 1, pedido))
         Assert.Empty(nav.Linhas("gdvCarrinho"))
+        ' The next sale on the page stores its own change, not the last one's.
+        SelecionarUltimoPedido(nav)
+        nav.Clicar("btnPagamento", "txtPedidoValor", "30")
+        Assert.Equal("0.00", Banco.Valor("SELECT troco FROM venda WHERE referencia = " & nav.Valor("txtPedido")))
     End Sub
 
     <Fact>

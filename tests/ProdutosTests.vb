@@ -42,6 +42,7 @@ Public Class ProdutosTests
         Assert.Equal("Informe a venda!!", nav.Texto("lblErro"))
 
         Dim modelo = NovoProduto(nav, "12.5", "7")
+        Assert.Equal("Dados cadastrados com sucesso!!", nav.Texto("lblErro"))
         Assert.Equal("12.50|10.50|7.00", Banco.Valor("SELECT venda || '|' || custo || '|' || est_atual FROM produto WHERE modelo = '" & modelo & "'"))
     End Sub
 
@@ -95,15 +96,13 @@ Public Class ProdutosTests
     End Sub
 
     <Fact>
-    Public Sub RemoverPerguntaNoServidorERemove()
+    Public Sub RemoverPerguntaNoNavegadorERemove()
         Dim nav As New Navegador
         Dim modelo = NovoProduto(nav, "12.5", "7")
         Pesquisar(nav, modelo)
         nav.Disparar("dgvProduto", "Select$0")
-        Using resposta = Navegador.ResponderMsgBox("Remover produto")
-            nav.Clicar("imgbtnRemover")
-            Assert.True(resposta.WaitForExit(10000))
-        End Using
+        Assert.Contains("confirm(&#39;Deseja realmente remover?&#39;)", nav.Tag("imgbtnRemover"))
+        nav.Clicar("imgbtnRemover")
         Assert.Equal("Dados removidos com sucesso!!", nav.Texto("lblErro"))
         Pesquisar(nav, modelo)
         Assert.Empty(nav.Linhas("dgvProduto"))

@@ -3,11 +3,13 @@ Namespace BLL
     ''' Customers. acao 1 inserts, 2 updates, 3 deactivates.
     ''' </summary>
     Public Class ClienteBLL
+        Private _ultimoCodigo As Integer
+
         Public Sub Salvar(c As Cliente)
             Select Case c.acao
                 Case 1
-                    Conexao.Executar("INSERT INTO cliente (tipo, documento, nome, apelido, nascimento, status) VALUES (@p0, @p1, @p2, @p3, @p4, @p5)",
-                                     c.tipo, c.documento, c.nome, c.apelido, c.nascimento, c.status)
+                    _ultimoCodigo = Conexao.Escalar("INSERT INTO cliente (tipo, documento, nome, apelido, nascimento, status) VALUES (@p0, @p1, @p2, @p3, @p4, @p5) RETURNING cod",
+                                                    c.tipo, c.documento, c.nome, c.apelido, c.nascimento, c.status)
                 Case 2
                     Conexao.Executar("UPDATE cliente SET tipo = @p0, documento = @p1, nome = @p2, apelido = @p3, nascimento = @p4, status = @p5 WHERE cod = @p6",
                                      c.tipo, c.documento, c.nome, c.apelido, c.nascimento, c.status, c.cod)
@@ -17,11 +19,18 @@ Namespace BLL
         End Sub
 
         ''' <summary>
-        ''' The code of the customer saved last.
+        ''' The code of the customer this object inserted last, whoever else inserts meanwhile.
         ''' </summary>
         Public Function GetUltimoCodigo(loja As Integer) As Integer
-            Return Conexao.Escalar("SELECT COALESCE(MAX(cod), 0) FROM cliente")
+            Return _ultimoCodigo
         End Function
+
+        ''' <summary>
+        ''' Deletes the customer with its addresses and contacts.
+        ''' </summary>
+        Public Sub ExcluiCliente(cod As Integer)
+            Conexao.Executar("DELETE FROM contato WHERE codcliente = @p0; DELETE FROM endereco WHERE codcliente = @p0; DELETE FROM cliente WHERE cod = @p0", cod)
+        End Sub
 
         ''' <summary>
         ''' Customers whose name, nickname and document hold the typed text, with the given status,

@@ -3,11 +3,13 @@ Namespace BLL
     ''' Suppliers. acao 1 inserts, 2 updates, 3 deactivates.
     ''' </summary>
     Public Class FornecedorBLL
+        Private _ultimoCodigo As Integer
+
         Public Sub Salvar(f As Fornecedor)
             Select Case f.acao
                 Case 1
-                    Conexao.Executar("INSERT INTO fornecedor (tipo, documento, razao, fantasia, status) VALUES (@p0, @p1, @p2, @p3, @p4)",
-                                     f.tipo, f.documento, f.razao, f.fantasia, f.status)
+                    _ultimoCodigo = Conexao.Escalar("INSERT INTO fornecedor (tipo, documento, razao, fantasia, status) VALUES (@p0, @p1, @p2, @p3, @p4) RETURNING cod",
+                                                    f.tipo, f.documento, f.razao, f.fantasia, f.status)
                 Case 2
                     Conexao.Executar("UPDATE fornecedor SET tipo = @p0, documento = @p1, razao = @p2, fantasia = @p3, status = @p4 WHERE cod = @p5",
                                      f.tipo, f.documento, f.razao, f.fantasia, f.status, f.cod)
@@ -17,11 +19,18 @@ Namespace BLL
         End Sub
 
         ''' <summary>
-        ''' The code of the supplier saved last.
+        ''' The code of the supplier this object inserted last, whoever else inserts meanwhile.
         ''' </summary>
         Public Function GetUltimoCodigo() As Integer
-            Return Conexao.Escalar("SELECT COALESCE(MAX(cod), 0) FROM fornecedor")
+            Return _ultimoCodigo
         End Function
+
+        ''' <summary>
+        ''' Deletes the supplier with its addresses and contacts.
+        ''' </summary>
+        Public Sub ExcluiFornecedor(cod As Integer)
+            Conexao.Executar("DELETE FROM contato WHERE codfornecedor = @p0; DELETE FROM endereco WHERE codfornecedor = @p0; DELETE FROM fornecedor WHERE cod = @p0", cod)
+        End Sub
 
         ''' <summary>
         ''' Suppliers whose razão, fantasia and document hold the typed text, with the given status,

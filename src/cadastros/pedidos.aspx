@@ -4,7 +4,7 @@
     <p>
         <asp:ImageButton ID="imgbtnAdicionar" runat="server" AlternateText="Salvar pedido" />
         <asp:ImageButton ID="imgbtnEditar" runat="server" AlternateText="Editar pedido" />
-        <asp:ImageButton ID="imgbtnRemover" runat="server" AlternateText="Remover pedido" />
+        <asp:ImageButton ID="imgbtnRemover" runat="server" AlternateText="Remover pedido" OnClientClick="return confirm('Deseja realmente remover?');" />
         <asp:ImageButton ID="imgbtnCancelar" runat="server" AlternateText="Cancelar" />
         <asp:ImageButton ID="imgbtnImprimir" runat="server" AlternateText="Imprimir" OnClientClick="window.print(); return false;" />
     </p>

@@ -4,7 +4,7 @@
     <p>
         <asp:ImageButton ID="imgbtnAdicionar" runat="server" AlternateText="Adicionar" />
         <asp:ImageButton ID="imgbtnEditar" runat="server" AlternateText="Editar" />
-        <asp:ImageButton ID="imgbtnRemover" runat="server" AlternateText="Remover" />
+        <asp:ImageButton ID="imgbtnRemover" runat="server" AlternateText="Remover" OnClientClick="return confirm('Deseja realmente remover?');" />
         <asp:ImageButton ID="imgbtnPesquisar" runat="server" AlternateText="Pesquisar" />
         <asp:ImageButton ID="imgbtnCancelar" runat="server" AlternateText="Cancelar" />
         <asp:ImageButton ID="imgbtnVoltar" runat="server" AlternateText="Voltar" PostBackUrl="~/sistema/gerenciar.aspx" />
