@@ -151,7 +151,7 @@ Public Class clientes
             cliente.apelido = txtApelido.Text
             cliente.status = ddlStatus.SelectedValue
             ' A blank birth date counts as none and is saved as 01/01/1900.
-            cliente.nascimento = IIf((txtNascimento.Text.Trim) = "", "01/01/1900", txtNascimento.Text)
+            cliente.nascimento = IIf(txtNascimento.Text.Trim = "", "01/01/1900", txtNascimento.Text)
 
 
             cliente.acao = flag
@@ -294,7 +294,7 @@ Public Class clientes
             Me.txtEndereco.Text = cli.endereco.cod
             ' CEP comes back as a number and loses a leading zero; a 7-digit value gets one back,
             ' e.g. 1310100 becomes "01310100".
-            Me.txtCEP.Text = IIf(Len(cli.endereco.cep.ToString) = 7, "0" & CType(cli.endereco.cep, String), cli.endereco.cep)
+            Me.txtCEP.Text = IIf(Len(cli.endereco.cep.ToString) = 7, "0" & cli.endereco.cep, cli.endereco.cep)
             Me.txtLogradouro.Text = cli.endereco.logradouro
             Me.txtN.Text = cli.endereco.numero
             Me.txtComplemento.Text = cli.endereco.complemento

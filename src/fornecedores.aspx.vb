@@ -136,13 +136,13 @@ Partial Public Class fornecedores
         Try
             Dim bll As New BLL.FornecedorBLL
             Dim dtoF As New DTO.Fornecedor
-            ' An empty code becomes 0; any other text must be numeric or CInt throws.
-            dtoF.cod = CInt(IIf(txtCodigo.Text = "", 0, txtCodigo.Text))
+            ' An empty code becomes 0; any other text must be numeric or the conversion throws.
+            dtoF.cod = IIf(txtCodigo.Text = "", 0, txtCodigo.Text)
             dtoF.tipo = ddlDocumento.SelectedValue
             dtoF.documento = txtDocumento.Text
             dtoF.razao = txtRazao.Text
             dtoF.fantasia = txtFantasia.Text
-            dtoF.status = CInt(ddlStatus.SelectedValue)
+            dtoF.status = ddlStatus.SelectedValue
             dtoF.acao = flag
 
             bll.Salvar(dtoF)
@@ -166,7 +166,7 @@ Partial Public Class fornecedores
     Private Sub ExcluiFornecedor()
         Try
             Dim bll As New BLL.FornecedorBLL
-            bll.ExcluiFornecedor(CInt(txtCodigo.Text))
+            bll.ExcluiFornecedor(txtCodigo.Text)
             txtCodigo.Text = ""
         Catch ex As Exception
             lblErro.Text = ex.Message
@@ -178,24 +178,24 @@ Partial Public Class fornecedores
             Dim bllEnd As New BLL.EnderecoBLL
             Dim dtoEnd As New DTO.Endereco
             ' On edit and deactivate, txtEndereco must hold the code loaded by CarregaFornecedor;
-            ' when it is empty, CInt throws and the save returns False.
+            ' when it is empty, the conversion throws and the save returns False.
             If flag = 2 Or flag = 3 Then
-                dtoEnd.cod = CInt(txtEndereco.Text)
+                dtoEnd.cod = txtEndereco.Text
             End If
-            ' When the session has no value, CInt gives 0.
-            dtoEnd.loja = CInt(Session("loja"))
+            ' When the session has no value, the conversion gives 0.
+            dtoEnd.loja = Session("loja")
             ' Stored as an integer, so a leading zero is lost; CarregaFornecedor adds it back.
-            dtoEnd.cep = CInt(IIf(txtCEP.Text = "", 0, txtCEP.Text))
+            dtoEnd.cep = IIf(txtCEP.Text = "", 0, txtCEP.Text)
             dtoEnd.logradouro = txtLogradouro.Text
-            dtoEnd.numero = CInt(IIf(txtN.Text = "", 0, txtN.Text))
+            dtoEnd.numero = IIf(txtN.Text = "", 0, txtN.Text)
             dtoEnd.complemento = txtComplemento.Text
             dtoEnd.bairro = txtBairro.Text
             dtoEnd.cidade = txtCidade.Text
             dtoEnd.uf = txtUF.Text
             dtoEnd.codCliente = 0
-            dtoEnd.codFornecedor = CInt(IIf(txtCodigo.Text = "", 0, txtCodigo.Text))
+            dtoEnd.codFornecedor = IIf(txtCodigo.Text = "", 0, txtCodigo.Text)
             dtoEnd.codFuncionario = 0
-            dtoEnd.status = CInt(ddlStatus.SelectedValue)
+            dtoEnd.status = ddlStatus.SelectedValue
             dtoEnd.acao = flag
 
             bllEnd.Salvar(dtoEnd)
@@ -210,19 +210,19 @@ Partial Public Class fornecedores
             Dim bllCont As New BLL.ContatoBLL
             Dim dtoCont As New DTO.Contato
             If flag = 2 Or flag = 3 Then
-                dtoCont.cod = CInt(txtContato.Text)
+                dtoCont.cod = txtContato.Text
             End If
-            dtoCont.loja = CInt(Session("loja"))
+            dtoCont.loja = Session("loja")
             dtoCont.representante = txtRepresentante.Text
             dtoCont.email = txtEmail.Text
             ' Empty phone fields are stored as the text "0".
-            dtoCont.telefone = CStr(IIf(txtTelefone.Text = "", 0, txtTelefone.Text))
-            dtoCont.celular = CStr(IIf(txtCelular.Text = "", 0, txtCelular.Text))
-            dtoCont.fax = CStr(IIf(txtFax.Text = "", 0, txtFax.Text))
+            dtoCont.telefone = IIf(txtTelefone.Text = "", 0, txtTelefone.Text)
+            dtoCont.celular = IIf(txtCelular.Text = "", 0, txtCelular.Text)
+            dtoCont.fax = IIf(txtFax.Text = "", 0, txtFax.Text)
             dtoCont.codCliente = 0
-            dtoCont.codFornecedor = CInt(IIf(txtCodigo.Text = "", 0, txtCodigo.Text))
+            dtoCont.codFornecedor = IIf(txtCodigo.Text = "", 0, txtCodigo.Text)
             dtoCont.codFuncionario = 0
-            dtoCont.status = CInt(ddlStatus.SelectedValue)
+            dtoCont.status = ddlStatus.SelectedValue
             dtoCont.acao = flag
 
             bllCont.Salvar(dtoCont)
@@ -275,7 +275,7 @@ Partial Public Class fornecedores
             dtoForn.razao = txtRazao.Text
             dtoForn.fantasia = txtFantasia.Text
             dtoForn.documento = txtDocumento.Text
-            dtoForn.status = CInt(ddlStatus.SelectedValue)
+            dtoForn.status = ddlStatus.SelectedValue
 
             CarregaGrid(dtoForn)
         Catch ex As Exception
@@ -301,7 +301,7 @@ Partial Public Class fornecedores
         Dim grd As GridViewRow = dgvFornecedor.SelectedRow
         ' Column 1 of the grid must hold the supplier code; changing the column order in the
         ' markup breaks this.
-        CarregaFornecedor(CInt(grd.Cells(1).Text))
+        CarregaFornecedor(grd.Cells(1).Text)
         dgvFornecedor.Visible = False
         pnlGrid.Visible = False
     End Sub
@@ -334,7 +334,7 @@ Partial Public Class fornecedores
             txtEndereco.Text = dtoForn.endereco.cod
             ' A 7-digit value gets its leading zero back, so 1310100 is shown as "01310100"; other
             ' lengths are shown unchanged.
-            txtCEP.Text = IIf(Len(dtoForn.endereco.cep.ToString) = 7, "0" & CStr(dtoForn.endereco.cep), dtoForn.endereco.cep)
+            txtCEP.Text = IIf(Len(dtoForn.endereco.cep.ToString) = 7, "0" & dtoForn.endereco.cep, dtoForn.endereco.cep)
             txtLogradouro.Text = dtoForn.endereco.logradouro
             txtN.Text = dtoForn.endereco.numero
             txtComplemento.Text = dtoForn.endereco.complemento
