@@ -94,7 +94,6 @@ Public Class pedidos
     Sub CarregaGridCarrinho()
         Try
             Dim carrinho As New CarrinhoBLL
-            Dim produto As New Carrinho
 
             _cars = carrinho.Consultar(Session("loja"))
 
@@ -424,7 +423,7 @@ Public Class pedidos
             carrinho.produto.venda = String.Format("{0:n}", Convert.ToDouble(prod.venda))
             carrinho.qtd = txtQuantidade.Text
             carrinho.desconto = dgvProduto.SelectedRow.Cells(6).Text - Convert.ToDouble(carrinho.produto.venda)
-            carrinho.total = String.Format("{0:n}", Convert.ToDouble(Convert.ToDouble(prod.venda) * CDbl(txtQuantidade.Text)))
+            carrinho.total = String.Format("{0:n}", Convert.ToDouble(prod.venda) * CDbl(txtQuantidade.Text))
             carrinho.funcionario.cod = ddlVendedor.SelectedValue
             carrinho.caixa = Session("loja")
             carrinho.acao = flag
@@ -442,8 +441,6 @@ Public Class pedidos
     End Sub
 
     Protected Sub gdvCarrinho_RowDeleting(sender As Object, e As GridViewDeleteEventArgs) Handles gdvCarrinho.RowDeleting
-        Dim carrinho As New CarrinhoBLL
-        Dim cart As New Carrinho
         Dim celula As TableCell = gdvCarrinho.Rows(e.RowIndex).Cells(1)
         RemoveCarrinho(celula.Text)
     End Sub
@@ -514,14 +511,14 @@ Public Class pedidos
 
     Sub SalvaMovimentacao(ByVal flag As Integer, ByVal estoque As Integer)
         Try
-            Dim qtd, pedido As Integer
+            Dim i, pedido As Integer
             Dim movimentacao As New Movimentacao
             Dim salvaMovimenta As New MovimentacaoBLL
 
             ''Manipular a coleção do pedido
-            Dim s As New PedidoBLL
+            Dim pegaPedido As New PedidoBLL
             If flag = 1 Then
-                pedido = s.GetUltimoCodigo(Session("loja"))
+                pedido = pegaPedido.GetUltimoCodigo(Session("loja"))
             Else
                 pedido = txtPedido.Text
                 salvaMovimenta.Limpar(pedido)
@@ -533,19 +530,19 @@ Public Class pedidos
 
             CarregaGridCarrinho()
 
-            For qtd = 0 To _cars.Count - 1
+            For i = 0 To _cars.Count - 1
                 movimentacao.data = txtData.Text
                 movimentacao.hora = Date.Now
-                movimentacao.item = _cars.Item(qtd).item
-                movimentacao.produto.cod = _cars.Item(qtd).produto.cod
-                movimentacao.produto.modelo = _cars.Item(qtd).produto.modelo
-                movimentacao.produto.venda = _cars.Item(qtd).produto.venda
-                movimentacao.desconto = _cars.Item(qtd).desconto
-                movimentacao.qtd = _cars.Item(qtd).qtd
-                movimentacao.total = _cars.Item(qtd).total
-                movimentacao.funcionario.cod = _cars.Item(qtd).funcionario.cod
+                movimentacao.item = _cars.Item(i).item
+                movimentacao.produto.cod = _cars.Item(i).produto.cod
+                movimentacao.produto.modelo = _cars.Item(i).produto.modelo
+                movimentacao.produto.venda = _cars.Item(i).produto.venda
+                movimentacao.desconto = _cars.Item(i).desconto
+                movimentacao.qtd = _cars.Item(i).qtd
+                movimentacao.total = _cars.Item(i).total
+                movimentacao.funcionario.cod = _cars.Item(i).funcionario.cod
                 movimentacao.venda.cod = pedido
-                movimentacao.caixa = _cars.Item(qtd).caixa
+                movimentacao.caixa = _cars.Item(i).caixa
                 movimentacao.acao = flag
 
                 salvaMovimenta.Salvar(movimentacao)
@@ -601,8 +598,6 @@ Public Class pedidos
 
     Protected Sub btnPagamento_Click(sender As Object, e As EventArgs) Handles btnPagamento.Click
         Try
-            Dim vendas As New VendasBLL
-
             If lblForma.Text = "Forma de Pagamento" Then
                 lblErro.Text = "Selecione uma forma de pagamento!!"
                 ddlForma.Focus()
@@ -645,8 +640,6 @@ Public Class pedidos
 
                     SalvaVenda(1)
                     SalvaMovimentacao(2, 1)
-
-                    Dim altera As PedidoBLL = New PedidoBLL
 
                     AlteraPedido(txtPedido.Text)
 
@@ -786,7 +779,6 @@ Public Class pedidos
             Dim pegaPedido As PedidoBLL = New PedidoBLL
             Dim pedido As Pedido
 
-            pedido = New Pedido
             LimpaTudo()
 
             pedido = pegaPedido.Selecionar(cod)
@@ -820,7 +812,6 @@ Public Class pedidos
 
     Private Sub MovimentacaoParaCarrinho(ByVal cod As Integer)
 
-        Dim mov As New Movimentacao
         Dim movBLL As New MovimentacaoBLL
         Dim cartBLL As New CarrinhoBLL
         Dim lsMov As List(Of Movimentacao)
